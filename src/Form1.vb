@@ -283,7 +283,7 @@ Public Class Form1
         einstellungenspeichern()
     End Sub
 
-    Private Sub nud_tage_MouseClick(sender As Object, e As MouseEventArgs) Handles nud_tage.MouseClick
+    Private Sub nud_tage_MouseClick(sender As Object, e As MouseEventArgs) Handles nud_tage.MouseUp
         einstellungenspeichern()
     End Sub
 
