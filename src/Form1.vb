@@ -2,9 +2,9 @@ Public Class Form1
 
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        FolderBrowserDialog1.ShowDialog()
+        Dim ergebnis As DialogResult = FolderBrowserDialog1.ShowDialog()
         Dim sPath As String = FolderBrowserDialog1.SelectedPath
-        If sPath.Length > 1 Then
+        If ergebnis = DialogResult.OK And sPath.Length > 1 Then
             ListBox1.Items.Add(sPath)
         End If
         abspeichern()
@@ -16,9 +16,9 @@ Public Class Form1
     End Sub
 
     Private Sub TextBox1_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox1.MouseClick
-        FolderBrowserDialog1.ShowDialog()
+        Dim ergebnis As DialogResult = FolderBrowserDialog1.ShowDialog()
         Dim sPath As String = FolderBrowserDialog1.SelectedPath
-        If sPath.Length > 1 Then
+        If ergebnis = DialogResult.OK And sPath.Length > 1 Then
             TextBox1.Text = sPath
         End If
 

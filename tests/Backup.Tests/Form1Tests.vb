@@ -59,6 +59,29 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub AddingAFolderAndChoosingTheTargetTakeTheDialogsPathAndCancelChangesNothing()
+        Dim a = Folder("a")
+        Dim f = Shown()
+        f.FolderBrowserDialog1.SelectedPath = a
+        AnswerDialog("OK")
+        f.Button1.PerformClick()
+        AnswerDialog("OK")
+        Raise(f.TextBox1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(a & vbCrLf, File.ReadAllText("items.txt"))
+        Assert.Equal(a, File.ReadAllText("speicher.txt"))
+
+        ' Cancel keeps the dialog's earlier path, which must not be taken again.
+        f.TextBox1.Text = dir
+        AnswerDialog("Cancel")
+        f.Button1.PerformClick()
+        AnswerDialog("Cancel")
+        Raise(f.TextBox1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(a & vbCrLf, File.ReadAllText("items.txt"))
+        Assert.Equal(dir, File.ReadAllText("speicher.txt"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub RemovingAFolderRewritesItems()
         File.WriteAllText("items.txt", "eins" & vbCrLf & "zwei" & vbCrLf)
         Dim f = Shown()
@@ -127,6 +150,17 @@ Public Class Form1Tests
     ' Raises a control's event as a user's click does.
     Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
         GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ' Clicks the button of the folder dialog that the next click opens, as a user does.
+    Private Shared Sub AnswerDialog(button As String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               Application.OpenForms.Cast(Of Form)().SelectMany(Function(d) d.Controls.OfType(Of Button)()) _
+                                   .Single(Function(b) b.Text = button).PerformClick()
+                           End Sub
+        t.Start()
     End Sub
 
     ' Pumps messages while Timer1 runs, until done holds or ten seconds pass.
