@@ -140,6 +140,7 @@ Public Class Form1
         ' The timestamp is day.month.year_hour-minute without zero padding. It is shared by every
         ' archive and the error log of this run.
         Dim jetzt As String = Now.Day & "." & Now.Month & "." & Now.Year & "_" & Now.Hour & "-" & Now.Minute
+        Dim vergebeneNamen As New List(Of String)
         Try
             Dim lines() As String = System.IO.File.ReadAllText("items.txt").Split(vbCr)
             For Each line As String In lines
@@ -159,6 +160,9 @@ Public Class Form1
 
                             '-- Name Zip-Datei
                             Dim zipfile As String = driveObsoleth1 & System.IO.Path.GetFileName(line) & "_" & jetzt & "_.zip"
+                            ' A further folder of the same name gets a number, so it does not overwrite the first.
+                            If vergebeneNamen.Contains(zipfile, StringComparer.OrdinalIgnoreCase) Then zipfile = driveObsoleth1 & System.IO.Path.GetFileName(line) & "_" & jetzt & "_" & vergebeneNamen.Count & ".zip"
+                            vergebeneNamen.Add(zipfile)
                             lbl_aktuell.Text = line
                             Application.DoEvents()
 

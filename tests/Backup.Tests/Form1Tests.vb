@@ -95,15 +95,18 @@ Public Class Form1Tests
     <Fact>
     Public Sub BackUpNowZipsEachFolderLogsTheMissingOneAndNeedsATarget()
         Dim a = Folder("a"), b = Folder("b"), missing = Path.Combine(dir, "fehlt")
+        Dim a2 = Directory.CreateDirectory(Path.Combine(dir, "zwei", "a")).FullName
         Directory.CreateDirectory(Path.Combine(a, "sub"))
         File.WriteAllText(Path.Combine(a, "sub", "tief.txt"), "tief")
         Dim target = Directory.CreateDirectory(Path.Combine(dir, "ziel")).FullName
-        File.WriteAllText("items.txt", a & vbCrLf & missing & vbCrLf & b & vbCrLf)
+        File.WriteAllText("items.txt", a & vbCrLf & missing & vbCrLf & b & vbCrLf & a2 & vbCrLf)
         File.WriteAllText("speicher.txt", target)
         Dim f = Shown()
         f.Button3.PerformClick()
 
-        Dim zips = Directory.GetFiles(target).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray()
+        ' The second folder named a gets its own archive, so it does not overwrite the first.
+        Assert.Equal(3, Directory.GetFiles(target).Length)
+        Dim zips = Directory.GetFiles(target, "*_.zip").Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray()
         Assert.Equal(2, zips.Length)
         Assert.Matches("^a_\d{1,2}\.\d{1,2}\.\d{4}_\d{1,2}-\d{1,2}_\.zip$", zips(0))
         Assert.Equal("b" & zips(0).Substring(1), zips(1))
