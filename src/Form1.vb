@@ -215,10 +215,14 @@ Public Class Form1
     Sub altesloeschen()
         If cb_loeschen.Checked = True Then
             Dim driveObsoleth1 As String = ""
+            ' Without speicher.txt no target folder was chosen, so there is nothing to delete.
+            If Not System.IO.File.Exists("speicher.txt") Then Exit Sub
             Dim lineDrive1() As String = System.IO.File.ReadAllText("speicher.txt").Split(vbCr)
             For Each lined As String In lineDrive1
                 driveObsoleth1 = lined & "\"
             Next
+            ' An empty target would leave a lone backslash, the drive's root; a missing target holds nothing.
+            If driveObsoleth1 = "\" Or Not System.IO.Directory.Exists(driveObsoleth1) Then Exit Sub
 
             Dim filePath As String() = System.IO.Directory.GetFiles(driveObsoleth1)
             For Each File As String In filePath

@@ -147,12 +147,18 @@ Public Class Form1Tests
         LetTimerFire(f, Function() Not File.Exists(old))
         Assert.False(File.Exists(old))
         Assert.NotEmpty(Directory.GetFiles(target, "a_*.zip"))
+
+        ' With the target folder gone, or without speicher.txt, a tick deletes nothing and does not fail.
+        Directory.Delete(target, True)
+        Raise(f.Timer1, "OnTick", EventArgs.Empty)
+        File.Delete("speicher.txt")
+        Raise(f.Timer1, "OnTick", EventArgs.Empty)
         f.Close()
     End Sub
 
-    ' Raises a control's event as a user's click does.
-    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
-        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    ' Raises a control's or the timer's event as a user's click or the clock does.
+    Private Shared Sub Raise(c As Object, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
     ' Clicks the button of the folder dialog that the next click opens, as a user does.
