@@ -291,7 +291,7 @@ Public Class Form1
         einstellungenspeichern()
     End Sub
 
-    Private Sub nud_tage_MouseClick(sender As Object, e As MouseEventArgs) Handles nud_tage.MouseUp
+    Private Sub nud_tage_MouseUp(sender As Object, e As MouseEventArgs) Handles nud_tage.MouseUp
         einstellungenspeichern()
     End Sub
 
