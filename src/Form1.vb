@@ -107,27 +107,27 @@ Public Class Form1
 
     Sub backup()
         '########################################################################### Check auf das Laufwerk
-        Dim driveObsoleth As String = ""
+        Dim drive As String = ""
         Try
             ' A missing speicher.txt throws here, so no backup runs.
-            Dim lineDrive() As String = System.IO.File.ReadAllText("speicher.txt").Split(" ")
-            For Each lined As String In lineDrive
-                driveObsoleth = lined
+            Dim driveParts() As String = System.IO.File.ReadAllText("speicher.txt").Split(" ")
+            For Each part As String In driveParts
+                drive = part
             Next
         Catch ex As Exception
             Exit Sub
         End Try
 
         '########################################################################### Check auf den Ordner
-        Dim driveObsoleth1 As String = ""
+        Dim targetFolder As String = ""
         ' The target folder is the last CR-separated piece with a backslash added. speicher.txt
         ' holds only the text box content, with no line break.
-        Dim lineDrive1() As String = System.IO.File.ReadAllText("speicher.txt").Split(vbCr)
-        For Each lined As String In lineDrive1
-            driveObsoleth1 = lined & "\"
+        Dim folderParts() As String = System.IO.File.ReadAllText("speicher.txt").Split(vbCr)
+        For Each part As String In folderParts
+            targetFolder = part & "\"
         Next
 
-        If driveObsoleth = "" Or driveObsoleth1 = "" Then
+        If drive = "" Or targetFolder = "" Then
             Exit Sub
         End If
 
@@ -159,9 +159,9 @@ Public Class Form1
                             zip.UseZip64WhenSaving = CType(-1, Ionic.Zip.Zip64Option)
 
                             '-- Name Zip-Datei
-                            Dim zipfile As String = driveObsoleth1 & System.IO.Path.GetFileName(line) & "_" & jetzt & "_.zip"
+                            Dim zipfile As String = targetFolder & System.IO.Path.GetFileName(line) & "_" & jetzt & "_.zip"
                             ' A further folder of the same name gets a number, so it does not overwrite the first.
-                            If vergebeneNamen.Contains(zipfile, StringComparer.OrdinalIgnoreCase) Then zipfile = driveObsoleth1 & System.IO.Path.GetFileName(line) & "_" & jetzt & "_" & vergebeneNamen.Count & ".zip"
+                            If vergebeneNamen.Contains(zipfile, StringComparer.OrdinalIgnoreCase) Then zipfile = targetFolder & System.IO.Path.GetFileName(line) & "_" & jetzt & "_" & vergebeneNamen.Count & ".zip"
                             vergebeneNamen.Add(zipfile)
                             lbl_aktuell.Text = line
                             Application.DoEvents()
@@ -214,17 +214,17 @@ Public Class Form1
 
     Sub altesloeschen()
         If cb_loeschen.Checked = True Then
-            Dim driveObsoleth1 As String = ""
+            Dim targetFolder As String = ""
             ' Without speicher.txt no target folder was chosen, so there is nothing to delete.
             If Not System.IO.File.Exists("speicher.txt") Then Exit Sub
-            Dim lineDrive1() As String = System.IO.File.ReadAllText("speicher.txt").Split(vbCr)
-            For Each lined As String In lineDrive1
-                driveObsoleth1 = lined & "\"
+            Dim folderParts() As String = System.IO.File.ReadAllText("speicher.txt").Split(vbCr)
+            For Each part As String In folderParts
+                targetFolder = part & "\"
             Next
             ' An empty target would leave a lone backslash, the drive's root; a missing target holds nothing.
-            If driveObsoleth1 = "\" Or Not System.IO.Directory.Exists(driveObsoleth1) Then Exit Sub
+            If targetFolder = "\" Or Not System.IO.Directory.Exists(targetFolder) Then Exit Sub
 
-            Dim filePath As String() = System.IO.Directory.GetFiles(driveObsoleth1)
+            Dim filePath As String() = System.IO.Directory.GetFiles(targetFolder)
             For Each File As String In filePath
                 Dim fi As New System.IO.FileInfo(File)
                 Try
