@@ -78,18 +78,18 @@ Public Class Form1
 
         Try
             Dim lines() As String = System.IO.File.ReadAllLines("config.txt")
-            Dim str As Integer = 0
+            Dim lineIndex As Integer = 0
 
             For Each line As String In lines
                 Dim strings() As String = line.Split(vbCr)
                 ' The line order must match einstellungenspeichern: delete flag, days to keep,
                 ' then interval hours. If one line fails to parse, the lines after it are not
                 ' read.
-                If str = 0 Then cb_loeschen.Checked = CBool(strings(0))
-                If str = 1 Then nud_tage.Value = CInt(strings(0))
+                If lineIndex = 0 Then cb_loeschen.Checked = CBool(strings(0))
+                If lineIndex = 1 Then nud_tage.Value = CInt(strings(0))
                 ' Setting this value raises ValueChanged, which sets the timer interval.
-                If str = 2 Then NumericUpDown1.Value = CInt(strings(0))
-                str += 1
+                If lineIndex = 2 Then NumericUpDown1.Value = CInt(strings(0))
+                lineIndex += 1
             Next
         Catch ex As Exception
         End Try
