@@ -182,12 +182,12 @@ Public Class Form1
                         cb_fehler.Items.Add(line)
                         cb_fehler.Text = line
 
-                        Dim IO As System.IO.StreamWriter
+                        Dim logWriter As System.IO.StreamWriter
                         ' The log is opened in append mode with the run timestamp in its name, so
                         ' all failures of one run go into one file.
-                        IO = My.Computer.FileSystem.OpenTextFileWriter("Fehler_Logdatei_" & jetzt & ".txt", True)
-                        IO.WriteLine("Fehler beim Sichern von: " & line & vbCrLf & "#######################" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf)
-                        IO.Close()
+                        logWriter = My.Computer.FileSystem.OpenTextFileWriter("Fehler_Logdatei_" & jetzt & ".txt", True)
+                        logWriter.WriteLine("Fehler beim Sichern von: " & line & vbCrLf & "#######################" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf)
+                        logWriter.Close()
 
                     End Try
 
@@ -199,10 +199,10 @@ Public Class Form1
 
         Catch ex As Exception
             lbl_aktuell.Text = "zur Zeit keine Sicherung"
-            Dim IO As System.IO.StreamWriter
-            IO = My.Computer.FileSystem.OpenTextFileWriter("Fehler_Logdatei_" & jetzt & ".txt", True)
-            IO.WriteLine("Fehler beim Sichern von: " & Text & vbCrLf & "#######################" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf)
-            IO.Close()
+            Dim logWriter As System.IO.StreamWriter
+            logWriter = My.Computer.FileSystem.OpenTextFileWriter("Fehler_Logdatei_" & jetzt & ".txt", True)
+            logWriter.WriteLine("Fehler beim Sichern von: " & Text & vbCrLf & "#######################" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf)
+            logWriter.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
