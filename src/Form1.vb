@@ -224,9 +224,9 @@ Public Class Form1
             ' An empty target would leave a lone backslash, the drive's root; a missing target holds nothing.
             If targetFolder = "\" Or Not System.IO.Directory.Exists(targetFolder) Then Exit Sub
 
-            Dim filePath As String() = System.IO.Directory.GetFiles(targetFolder)
-            For Each File As String In filePath
-                Dim fi As New System.IO.FileInfo(File)
+            Dim filePaths As String() = System.IO.Directory.GetFiles(targetFolder)
+            For Each filePath As String In filePaths
+                Dim fi As New System.IO.FileInfo(filePath)
                 Try
                     ' Every file in the target folder is checked, not only archives. A file is
                     ' deleted when its creation time is more than nud_tage days old. Each file has
