@@ -44,7 +44,7 @@ Public Class Form1
         Application.DoEvents()
 
 
-        For i As Integer = 0 To ListBox1.Items.Count - 1 Step +1
+        For i As Integer = 0 To ListBox1.Items.Count - 1
 
             ' One path per line, which Form1_Load reads back with ReadLines.
             System.IO.File.AppendAllText(filename, ListBox1.Items.Item(i).ToString & vbCrLf)
