@@ -256,9 +256,7 @@ Public Class Form1
 
         ' Hours to milliseconds: 24 gives 24 × 3,600,000 = 86,400,000, the designer default. The
         ' maximum of 168 gives 604,800,000, which still fits in an Integer.
-        Dim Minuten_In_Stunden As Integer = NumericUpDown1.Value * 1000 * 60 * 60
-
-        Timer1.Interval = Minuten_In_Stunden
+        Timer1.Interval = NumericUpDown1.Value * 1000 * 60 * 60
         ' Stopping and starting again restarts the countdown, so the new interval counts from now.
         Timer1.Stop()
         Timer1.Start()
